@@ -147,6 +147,7 @@ Public Class Form1
     Private Sub ClearBox()
         Dim g As Graphics = PictureBox.CreateGraphics
         g.Clear(Color.White)
+        g.Dispose()
 
     End Sub
 
@@ -182,17 +183,17 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Returns False if Convert.ToSingle throws on non-numeric text, if the font or grid size is
-    ''' negative, or if an offset exceeds the grid size. Zero sizes and negative offsets, like the
-    ''' default -2, pass.
+    ''' Returns False if Convert.ToSingle throws on non-numeric text, if the font size is not above
+    ''' 0, if the grid size rounds (as CInt in Draw_Page) to 0 or less, or if an offset exceeds the
+    ''' grid size. Negative offsets, like the default -2, pass.
     ''' </summary>
     Private Function Check_Param() As Boolean
         Try
-            If Convert.ToSingle(txtFontSize.Text) < 0 Then
+            If Convert.ToSingle(txtFontSize.Text) <= 0 Then
                 Check_Param = False
                 Exit Function
             End If
-            If Convert.ToSingle(txtGridSize.Text) < 0 Then
+            If CInt(Convert.ToSingle(txtGridSize.Text)) <= 0 Then
                 Check_Param = False
                 Exit Function
             End If
@@ -314,6 +315,7 @@ Public Class Form1
         End If
 
         g.Dispose()
+        drawFont.Dispose()
 
         If outputFile Then
             ' The file goes to the working directory, named by the page in hex: page 161 becomes
@@ -324,6 +326,7 @@ Public Class Form1
             ' the preview.
             g = PictureBox.CreateGraphics
             g.DrawImage(bmp, 0, 0)
+            g.Dispose()
         End If
         bmp.Dispose()
 

@@ -128,11 +128,14 @@ Public Class Form1Tests
 
     <Theory>
     <InlineData("txtFontSize", "big")>
+    <InlineData("txtFontSize", "0")>
     <InlineData("txtGridSize", "-1")>
+    <InlineData("txtGridSize", "0.4", "0")>
     <InlineData("txtLOffset", "21")>
     <InlineData("txtTOffset", "21")>
-    Public Sub BadInput_LeavesExportWritingNoFile(field As String, text As String)
+    Public Sub BadInput_LeavesExportWritingNoFile(field As String, text As String, Optional topOffset As String = "1")
         Using form = ShowForm()
+            form.txtTOffset.Text = topOffset
             form.Controls(field).Text = text
             Assert.Empty(Export(form))
         End Using

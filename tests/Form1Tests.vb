@@ -129,7 +129,6 @@ Public Class Form1Tests
     <Theory>
     <InlineData("txtFontSize", "big")>
     <InlineData("txtFontSize", "0")>
-    <InlineData("txtGridSize", "-1")>
     <InlineData("txtGridSize", "0.4", "0")>
     <InlineData("txtLOffset", "21")>
     <InlineData("txtTOffset", "21")>

@@ -1,5 +1,4 @@
 Public Class Form1
-    Dim i As Integer
     Dim Str As String
     Dim b0 As Byte
     Dim b(2) As Byte

@@ -177,7 +177,6 @@ Public Class Form1
                 Next
         End Select
         MsgBox("Done! Change output to 1-bit BMP before editing!")
-        Return
 
     End Sub
 
@@ -210,7 +209,6 @@ Public Class Form1
             Exit Function
         End Try
         Check_Param = True
-        Exit Function
 
     End Function
 
